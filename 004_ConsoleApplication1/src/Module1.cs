@@ -1,0 +1,85 @@
+using System;
+
+namespace ConsoleApplication1
+{
+    [Microsoft.VisualBasic.CompilerServices.StandardModule]
+    internal static class Module1
+    {
+        public static double f(double x)
+        {
+            return 1 / x;
+        }
+
+        [STAThread]
+        public static void Main()
+        {
+            Console.WriteLine("Число элементарных отрезков?");
+            Console.WriteLine();
+
+            int n;
+            double a, b, h;
+            n = Int32.Parse(Console.ReadLine());
+            b = 3.0 / 2;
+            a = 1.0 / 2;
+            // Step width, e.g. n = 4 gives h = 1/4 = 0.25. Zero n divides by zero and negative n
+            // flips the sign.
+            h = (b - a) / n;
+            int i;
+            double integral_middle, integral_with_lIntegraleft, integral_with_lIntegraright,
+            integral_with_lIntegratrapec, IIntegrantparabola, Integral_exact, x,
+            sum_Integral_parabola_odd,
+            sum_Integral_parabola_even;
+
+            integral_middle = 0;
+            sum_Integral_parabola_even = 0;
+            sum_Integral_parabola_odd = 0;
+
+            // Interior nodes only, i = 1..n-1; endpoints a and b are added separately in each
+            // formula. With n = 1 the loop never runs.
+            for (i = 1; i <= n - 1; i++)
+            {
+
+                x = a + i * h;
+                integral_middle = integral_middle + f(x);
+
+                if (i % 2 == 0)
+                {
+                    sum_Integral_parabola_even = sum_Integral_parabola_even + f(x);
+                }
+                else
+                {
+                    sum_Integral_parabola_odd = sum_Integral_parabola_odd + f(x);
+                }
+            }
+
+            // Exact value ln(1.5) - ln(0.5) = ln 3.
+            Integral_exact = Math.Log(b) - Math.Log(a);
+            // Left rectangles use nodes 0..n-1, so f(a) is added to the interior sum; right
+            // rectangles use nodes 1..n with f(b).
+            integral_with_lIntegraleft = h * (integral_middle + f(a));
+            integral_with_lIntegraright = h * (integral_middle + f(b));
+            integral_with_lIntegratrapec = h * ((f(a) + f(b)) / 2 + integral_middle);
+            // Simpson weights: interior odd i get 4, even i get 2, ends get 1. The weighting is
+            // only Simpson's rule when n is even; an odd n makes the last panel unpaired and skews
+            // the estimate.
+            IIntegrantparabola = h / 3 * (f(a) + f(b) + 2 * sum_Integral_parabola_even +
+            4 * sum_Integral_parabola_odd);
+
+            Console.WriteLine();
+            Console.WriteLine();
+            Console.WriteLine();
+            Console.WriteLine("Метод             Интеграл        Ошибка вычисления");
+            Console.WriteLine("Прямоуг. лев.     {0:f6}           {1:E6}", integral_with_lIntegraleft,
+            Integral_exact -
+                integral_with_lIntegraleft);
+            Console.WriteLine("Прямоуг. прав.    {0:f6}           {1,14:E6}", integral_with_lIntegraright,
+            Integral_exact - integral_with_lIntegraright);
+            Console.WriteLine("Трапеции          {0:f6}           {1:E6}", integral_with_lIntegratrapec,
+                              Integral_exact - integral_with_lIntegratrapec);
+            Console.WriteLine("Парабол           {0:f6}           {1,14:E6}", IIntegrantparabola,
+                              Integral_exact - IIntegrantparabola);
+            Console.ReadLine();
+
+        }
+    }
+}

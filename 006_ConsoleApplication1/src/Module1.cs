@@ -1,0 +1,87 @@
+using System;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace ConsoleApplication1
+{
+    internal static class Module1
+    {
+        /// <summary>
+        /// Counts occurrences of character in x, for example 2 for "3 1 2". Gives 0 when it is
+        /// absent or x is empty.
+        /// </summary>
+        public static int number(string x, string character)
+        {
+            var n = default(int);
+            while (!(x.IndexOf(character) == -1))
+            {
+                n = checked(n + 1);
+                x = x.Substring(checked(x.IndexOf(character) + 1));
+            }
+
+            return n;
+        }
+
+        public static bool Parity(int x)
+        {
+            if (x % 2 == 0)
+                return true;
+            else
+                return false;
+        }
+
+        [STAThread]
+        public static void Main()
+        {
+            while (true)
+            {
+                Console.WriteLine(" Введите перестановку:");
+                var x = Console.ReadLine();
+                // n separators mean n+1 numbers. A doubled, leading or trailing space leaves an
+                // empty piece that int.Parse rejects.
+                var n = number(x, " ");
+                var a = new int[n + 1];
+                int i, j;
+                checked
+                {
+                    var loopTo = n - 1;
+                    for (i = 0; i <= loopTo; i++)
+                    {
+                        a[i] = int.Parse(x.Substring(0, x.IndexOf(" ")));
+                        x = x.Substring(x.IndexOf(" ") + 1);
+                    }
+                    a[n] = int.Parse(x);
+                    var q = 0;
+                    var loopTo1 = n;
+                    // Every swap removes exactly one inversion, so q equals the inversion count
+                    // and its parity is the permutation's sign. For "3 1 2", q is 2, which is
+                    // even.
+                    for (i = loopTo1; i >= 0; i -= 1)
+                    {
+                        var loopTo2 = i;
+                        for (j = 1; j <= loopTo2; j++)
+                        {
+                            if (!(a[j] >= a[j - 1]))
+                            {
+                                // Swaps without a temporary. Inside checked, a sum beyond int
+                                // range throws OverflowException.
+                                a[j] += a[j - 1];
+                                a[j - 1] = a[j] - a[j - 1];
+                                a[j] -= a[j - 1];
+                                q += 1;
+                            }
+                        }
+                    }
+
+                    if (Parity(q))
+                        Console.WriteLine(" Четная перестановка");
+                    else
+                        Console.WriteLine(" Нечетная перестановка");
+                    // Waits for Enter before the screen is cleared for the next input.
+                    Console.ReadLine();
+                    Console.Clear();
+                }
+            }
+        }
+    }
+}

@@ -1,0 +1,52 @@
+Module Module1
+    ''' <summary>
+    ''' Acceleration is minus the slope of (1 - e^-x)^2, so it is zero at x = 0 and pulls back
+    ''' toward it.
+    ''' </summary>
+    Function a(x As Double) As Double
+        Return -2 * Math.Exp(-x) * (1 - Math.Exp(-x))
+    End Function
+    Sub Main()
+        Dim T, x, u, Period1, Period2, Step_1, t_end, Period As Double
+        Dim File As New System.IO.StreamWriter("output.csv")
+
+        Console.WriteLine("Введите необходимые данные:")
+        Console.Write(" х 0 = ") : x = Double.Parse(Console.ReadLine())
+        Console.Write("u0 = ") : u = Double.Parse(Console.ReadLine())
+        Console.Write("шаг по времени: = ") : Step_1 = 0.001
+        Console.Write(" кон _t = ") : t_end = Double.Parse(Console.ReadLine())
+        Console.WriteLine()
+        File.WriteLine("t; x(t); u(t)")
+        While (T < t_end)
+
+            ' Output
+            File.WriteLine("{0}; {1}; {2}; ", T, x, u)
+            'END Output
+
+            If (u * (u + a(x) * Step_1) < 0 And Period <= 1) Then
+                ' A turning point is where the next velocity changes sign; the first two set
+                ' Period1, the third sets Period2.
+                Period1 = T - Period1
+                Period = Period + 1
+            ElseIf (u * (u + a(x) * Step_1) < 0 And Period < 3) Then
+                Period2 = T - Period2
+                Period = Period + 1
+            End If
+            x = x + u * Step_1
+            ' This uses the new x, so swapping these two lines changes the integration scheme.
+            u = u + a(x) * Step_1
+            T = T + Step_1
+        End While
+        If (Period = 3) Then
+            Console.WriteLine(" Период колебаний : {0}", Period2 - Period1)
+            File.WriteLine("Period: {0}", Period2 - Period1)
+        Else
+            Console.WriteLine("!Ошибка! Невозможно определить период колебания при заданном времени")
+            File.WriteLine("!Error! Time interval is not valid")
+        End If
+        File.Close()
+
+        Console.ReadLine()
+    End Sub
+
+End Module

@@ -1,0 +1,48 @@
+namespace ConsoleApplication1
+{
+    using Microsoft.VisualBasic;
+    using System;
+
+    internal static class Module1
+    {
+        [STAThread]
+        public static void Main()
+        {
+            double term = 0.0;
+            double expTerm = 0.0;
+            double kV = 100.0;
+            double tEnd = 2000.0;
+            double tStep = 100.0;
+            double frequency = 100.0;
+            Console.WriteLine("Частота колебания:     {0}", frequency);
+            Console.WriteLine();
+            Console.WriteLine("T    |        Fv   |        (Ev)/h  (см-1)");
+            Console.WriteLine("-----------------------------------------");
+            // (2000 − 100) / 100 gives 19, so the loop prints 20 rows, for 100 K through 2000 K
+            // inclusive.
+            int steps = checked((int) Math.Round((tEnd - kV) / tStep));
+            for (int i = 0; i <= steps; i++)
+            {
+                double temperature = kV + (i * tStep);
+                double level = 0.0;
+                double energySum = term;
+                double partitionSum = expTerm;
+                do
+                {
+                    // Level energy (v + 1/2)·hc·ν in erg, with hc = 1.986E-16 erg·cm and k =
+                    // 1.381E-16 erg/K, weighted by its Boltzmann factor.
+                    term = (level + 0.5) * 1.986E-16 * frequency * Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature);
+                    energySum += term;
+                    expTerm = Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature);
+                    partitionSum += expTerm;
+                    level++;
+                }
+                while (Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature) > 1E-06);
+                double meanEnergy = energySum / partitionSum;
+                // Dividing by hc converts erg back to wavenumbers.
+                Console.WriteLine("{0,4}   |    {1,8:F4}  |   {2:E}", temperature, partitionSum, meanEnergy / (1.986E-16));
+            }
+            Console.ReadLine();
+        }
+    }
+}

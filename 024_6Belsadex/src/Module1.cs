@@ -1,0 +1,68 @@
+using System;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace Задача_6.Belsadex
+{
+    [StandardModule]
+    sealed class Module1
+    {
+        /// <summary>
+        /// Divides by s and by s*r, so s = 0 or r = 0 gives NaN; both must be nonzero.
+        /// </summary>
+        public static double f(double s, double r)
+        {
+            return Math.Exp(-0.0076 * Math.Pow(s, 2d)) * 
+                   Math.Sin(2.67 * s - 0.00004d * Math.Pow(s, 3d)) * 
+                   Math.Sin(s * r) / s / (s * r);
+        }
+
+        public static double g(double s, double r)
+        {
+            // Exact equality test: only s of exactly 1e-10 takes the single-term path; S here is
+            // 30.0000000001, so the loop always gets two terms.
+            if (s == 1e-10)
+            {
+                return f(s, r);
+            }
+
+            return f(s - 0.2d, r) + f(s, r);
+        }
+
+        [STAThread]
+        public static void Main()
+        {
+            double step;
+            double r1;
+            double r2;
+            double step_s;
+
+            double S;
+            // At s near 30 the damping factor is exp(-0.0076*900) = exp(-6.84).
+            S = 30.0000000001;
+
+
+            r1 = 3d;
+            r2 = 2.2d;
+            step = 0.05d;
+            step_s = (0.2d);
+            Console.WriteLine("Шаг интегрирования по s:   {0:F2}", step_s);
+            Console.WriteLine();
+            Console.WriteLine("     r            P(r)   ");
+            Console.WriteLine("--------------------------------");
+
+            double PrMinus;
+            double Pr;
+
+            // r grows by repeated addition of 0.05, so each r carries accumulated rounding.
+            for (double r = r2; r <= r1; r += step)
+            {
+                PrMinus = g(S, r);
+                Pr = f(S, r);
+
+                Console.WriteLine(" {0} ,   {1}  ", PrMinus, Pr);
+            }
+
+            Console.ReadLine();
+        }
+    }
+}

@@ -1,0 +1,56 @@
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using System;
+
+namespace ConsoleApplication1
+{
+    [StandardModule]
+    sealed class Module1
+    {
+        public static double Cp(double T)
+        {
+            // Heat capacity at temperature T. Log(T + 1) is 0 at T = 0, so Cp(0) = 0, and Cp stays
+            // below 3 for large T, for example Cp(50) ≈ 3·3.93/4.93 ≈ 2.39.
+            return 3.0 * Math.Log(T + 1.0) / (1.0 + Math.Log(T + 1.0));
+        }
+
+        [STAThread]
+        public static void Main()
+        {
+            double t = 0.0;
+            double res = 0.0, tn = 0.0, h = 0.0, tmax = 300.0, h1;
+            int n;
+            h1 = 50.0;
+            Console.WriteLine("Шаг интегрирования по t: ");
+            // Parse throws on text that is not a number. A step of zero makes the inner loop never
+            // end, and a negative step leaves only i = 0 in the sum.
+            h = double.Parse(Console.ReadLine());
+            Console.WriteLine();
+            Console.WriteLine();
+            Console.WriteLine("   T        Cp        H(t)");
+            Console.WriteLine("-------------------------------------");
+            // 300 / 50 gives 6, so there are 7 table rows, for T = 0, 50, ..., 300.
+            int loopTo = (int)Math.Round(tmax / h1);
+
+            // цикл
+            for (n = 0; n <= loopTo; n++)
+            {
+                // Подсчет H(T)
+                tn = t + n * h1;
+                // The sum is reset on every row because each H(T) is integrated again from 0.
+                res = 0.0;
+                // цикл
+                for (double i = 0.0; h >= 0 ? i <= tn : i >= tn; i += h)
+                    res += Cp(i);
+                // Trapezoid-style weighting. The loop sum already includes both end points when tn
+                // is a multiple of h, so adding their half-sum on top counts each end 1.5 times;
+                // with h = 50 and tn = 50, res = 50·(Cp(0) + Cp(50) + (Cp(0) + Cp(50))/2).
+                res = h * ((Cp(t) + Cp(tn)) / 2.0 + res);
+                // вывод
+                Console.WriteLine("{0}  {1:f5}  {2:f5}", tn, Cp(tn), res);
+            }
+
+            Console.ReadLine();
+        }
+    }
+}
