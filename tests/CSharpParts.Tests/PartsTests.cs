@@ -1,0 +1,43 @@
+using Xunit;
+
+public class PartsTests
+{
+    [Fact]
+    public void Part004_IntegralsOfOneOverX()
+    {
+        var printed = new Part("004").Run("4", "");
+        Assert.Contains("Прямоуг. лев.     1.283333", printed);
+        Assert.Contains("Прямоуг. прав.    0.950000", printed);
+        Assert.Contains("Трапеции          1.116667", printed);
+        Assert.Contains("Парабол           1.100000", printed);
+    }
+
+    [Fact]
+    public void Part006_PermutationParity()
+    {
+        // The part asks for permutations until input ends; each verdict waits for an Enter.
+        var printed = new Part("006").Run("3 1 2", "", "2 1 3", "");
+        Assert.Contains(" Четная перестановка\n Введите перестановку:\n Нечетная перестановка", printed);
+    }
+
+    [Fact]
+    public void Part015_BubbleSortFromFile()
+    {
+        var printed = new Part("015").Write("input.txt", "5", "5;3;9;1;7").Run("");
+        Assert.Equal("5,3,9,1,7,\n1,3,5,7,9,", printed);
+    }
+
+    [Fact]
+    public void Part020_VibrationalPartitionSum()
+    {
+        var printed = new Part("020").Run("");
+        Assert.Contains(" 100   |      0.6389  |   8.112653E+001", printed);
+    }
+
+    [Fact]
+    public void Part021_PascalTriangle()
+    {
+        var printed = new Part("021").Run("5", "");
+        Assert.EndsWith("\n  1 2 1 \n 1 3 3 1 \n1 4 6 4 1 \n", printed);
+    }
+}
