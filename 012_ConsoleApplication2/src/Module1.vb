@@ -19,14 +19,14 @@ Module Module1
 
         Console.WriteLine(" x       y       y'         h/2n         2n")
         Console.WriteLine(" ------------------------------------------------")
-        Console.WriteLine(" {0:f}    {1:f4}    {2:e1}", xf, y, diff(x, y))
+        Console.WriteLine(" {0:f}    {1:f4}    {2:e1}", xf, y, diff(xf, y))
 
         ' Six steps: (4 - 2.5) / 0.25 = 6, so j runs 0 to 5.
         For j = 0 To CInt((xend - xf) / dy) - 1
-            x = xf + j * dy
-            y = y2
-            y1 = y2
             Do
+                x = xf + j * dy
+                y = y2
+                y1 = y2
                 For i = 1 To n
                     y = y + dy / n * diff(x, y)
                     x = x + dy / n
@@ -43,7 +43,7 @@ Module Module1
             Loop Until Math.Abs((y1 - y) / y) <= h
             y2 = y1
             Console.WriteLine(" {0:f}  {1:f4}   {2:e1}   {3:e1}    {4}", _
-              x + 1, y1, diff(x, y1), dy / (2 * n), 2 * n)
+              x, y1, diff(x, y1), dy / (2 * n), 2 * n)
         Next j
         Console.ReadLine()
     End Sub

@@ -53,6 +53,15 @@ Public Class PartsTests
     End Sub
 
     <Fact>
+    Sub Part012_StepHalvingEndsAtXend()
+        ' Run fails past its time bound, as the part did when each step went on from the last.
+        Dim rows = New Part("012").Run("").Split(vbLf).Skip(3).Where(Function(l) l.Length > 0).ToArray()
+        Assert.Equal({"2.75", "3.00", "3.25", "3.50", "3.75", "4.00"}, rows.Select(Function(l) l.Split(" "c, StringSplitOptions.RemoveEmptyEntries)(0)))
+        Assert.StartsWith(" 2.75  -0.2452 ", rows(0))
+        Assert.StartsWith(" 4.00  -2.3449 ", rows(5))
+    End Sub
+
+    <Fact>
     Sub Part013_EulerSystem()
         Dim printed = New Part("013").Run("")
         Assert.Contains("0.00            1.0000            1.0000", printed)
