@@ -74,13 +74,17 @@ namespace Скобки
                         {
                             int line_size = Amount(line, "(");
                             bool id = true;
+                            int open = 0, close = 0;
                             // Runs once for each "(" pair, and each iteration consumes one "("
                             // from line and one ")" from line1.
                             for (int i = 1, loopTo = line_size; i <= loopTo; i++)
                             {
-                                // Both offsets are measured from the point just after the previous
-                                // bracket of the same kind.
-                                if (Position(ref line, "(") > Position(ref line1, ")"))
+                                // Each offset counts from just after the previous bracket of the
+                                // same kind, so offsets + 1 summed give the k-th bracket's position
+                                // in the whole line, plus one.
+                                open += Position(ref line, "(") + 1;
+                                close += Position(ref line1, ")") + 1;
+                                if (open > close)
                                     id = false;
                             }
                             if (!id)

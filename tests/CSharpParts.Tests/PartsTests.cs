@@ -1,3 +1,4 @@
+using System.Linq;
 using Xunit;
 
 public class PartsTests
@@ -18,6 +19,18 @@ public class PartsTests
         // The part asks for permutations until input ends; each verdict waits for an Enter.
         var printed = new Part("006").Run("3 1 2", "", "2 1 3", "");
         Assert.Contains(" Четная перестановка\n Введите перестановку:\n Нечетная перестановка", printed);
+    }
+
+    [Fact]
+    public void Part008_BracketVerdicts()
+    {
+        // Each line is followed by the Enter that clears the verdict; the part loops until input ends.
+        var lines = new[] { "((a))(b)", "(())", "()(())", "(a)(b)", ")(", "())(()", "abc", "((a)" };
+        var printed = new Part("008").Run(lines.SelectMany(line => new[] { line, "" }).ToArray());
+        var verdicts = printed.Split('\n').Where(line => line.StartsWith(" "));
+        var correct = " Расположение скобок корректно";
+        var wrong = " Неправильное расположение скобок";
+        Assert.Equal(new[] { correct, correct, correct, correct, wrong, wrong, " В строке нет скобок", " Различное количество скобок" }, verdicts);
     }
 
     [Fact]
