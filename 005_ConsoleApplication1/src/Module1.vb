@@ -94,7 +94,7 @@ Module Module1
         B = (Av_P - A * Av_T)
         ' ln(10) turns the base-10 slope into a natural-log slope, and 8.31441 is the gas constant
         ' in J/(mol·K).
-        DHv = (A * 8.31441 * Math.Log(10))
+        DHv = (-A * 8.31441 * Math.Log(10))
 
         Console.WriteLine(" Уравнение прямой:")
         Console.WriteLine()

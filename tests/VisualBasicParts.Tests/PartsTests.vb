@@ -1,6 +1,8 @@
 Imports Xunit
 
 Public Class PartsTests
+    ' Vapour pressure of water: temperature in °C; pressure in mmHg.
+    Private Shared ReadOnly Water As String() = {"5", "20;17.54", "40;55.32", "60;149.38", "80;355.1", "100;760"}
 
     <Fact>
     Sub Part001_BracketVerdicts()
@@ -28,6 +30,14 @@ Public Class PartsTests
     End Sub
 
     <Fact>
+    Sub Part005_HeatOfVaporisationIsPositive()
+        Dim printed = New Part("005").Write("Data.txt", Water).Run("")
+        Assert.Contains(" Y = -2358.813070 * X + 13.493828", printed)
+        Assert.Contains("r = 1.0000", printed)
+        Assert.Contains("DHv = 45158.6", printed)
+    End Sub
+
+    <Fact>
     Sub Part007_BisectionYield()
         Assert.Contains("было получено 6.70 (CH3)2C6H4", New Part("007").Run(""))
     End Sub
@@ -44,7 +54,7 @@ Public Class PartsTests
 
     <Fact>
     Sub Part011_ClausiusClapeyronFit()
-        Dim part = New Part("011").Write("data.csv", "5", "20;17.54", "40;55.32", "60;149.38", "80;355.1", "100;760")
+        Dim part = New Part("011").Write("data.csv", Water)
         Dim printed = part.Run("")
         Assert.Contains(" Y = -2358.813070 * X + 13.493828", printed)
         Assert.Contains("r = 1.0000", printed)
