@@ -36,8 +36,8 @@ namespace Задание_3
                     // each row lands exactly on a multiple of 100.
                     temperature = minTemperature + stepIndex * step;
                     level = 0;
-                    partitionSum = term;
-                    energySum = energyTerm;
+                    partitionSum = 0.0;
+                    energySum = 0.0;
                     do
                     {
                         // 1.986e-16 = h*c (erg*cm), 1.381e-16 = k (erg/K)

@@ -34,6 +34,15 @@ public class PartsTests
     }
 
     [Fact]
+    public void Part010_EachRowsSumsStartFromZero()
+    {
+        // One table for each of ν = 10, 100 and 1000, each ended by an Enter.
+        var printed = new Part("010").Run("", "", "", "");
+        var firstRows = printed.Split('\n').Where(line => line.StartsWith(" 100 ")).ToArray();
+        Assert.Equal(" 100   |       0.0008               | 5.000006E+002", firstRows[2]);
+    }
+
+    [Fact]
     public void Part015_BubbleSortFromFile()
     {
         var printed = new Part("015").Write("input.txt", "5", "5;3;9;1;7").Run("");
