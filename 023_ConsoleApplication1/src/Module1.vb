@@ -56,7 +56,7 @@ Module Module1
             For i As Integer = 0 To NM(0) - 1
                 I_R.WriteLine()
                 For j As Integer = 0 To MK(1) - 1
-                    I_R.Write(matr_rez(i, j))
+                    I_R.Write("{0};", matr_rez(i, j))
                 Next
             Next
             I_R.Close()

@@ -129,6 +129,19 @@ Public Class PartsTests
     End Sub
 
     <Fact>
+    Sub Part023_ProductReadsBackOrSizesDoNotFit()
+        Dim fits = New Part("023").Write("MATRIX.txt", "2;3", "3;2", "1;2;3;", "4;5;6;", "", "1;2;", "3;4;", "5;6;")
+        fits.Run()
+        Dim product = fits.Read("mult.txt").Split(vbLf).Skip(1).Where(Function(l) l.Trim().Length > 0).
+            Select(Function(l) l.Split(";"c, StringSplitOptions.RemoveEmptyEntries).Select(AddressOf Double.Parse))
+        Assert.Equal({New Double() {22, 28}, New Double() {49, 64}}, product)
+
+        Dim misfit = New Part("023").Write("MATRIX.txt", "2;2", "3;2", "1;2;", "3;4;", "", "1;2;", "3;4;", "5;6;")
+        Assert.Contains("ERROR!!!", misfit.Run())
+        Assert.False(IO.File.Exists(IO.Path.Combine(misfit.Folder, "mult.txt")))
+    End Sub
+
+    <Fact>
     Sub Part025_EquilibriumByBisection()
         Dim printed = New Part("025").Run("")
         Assert.DoesNotContain("ERROR", printed)
