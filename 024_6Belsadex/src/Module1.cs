@@ -18,8 +18,9 @@ namespace Задача_6.Belsadex
 
         public static double g(double s, double r)
         {
-            // Exact equality test: only s of exactly 1e-10 takes the single-term path; S here is
-            // 30.0000000001, so the loop always gets two terms.
+            // Exact equality test: only s of exactly 1e-10 takes the single-term path. Main's panels
+            // end at s = 0.2000000001, so each call gets both ends of its panel, the last one's lower
+            // end being 1e-10.
             if (s == 1e-10)
             {
                 return f(s, r);
@@ -50,16 +51,18 @@ namespace Задача_6.Belsadex
             Console.WriteLine("     r            P(r)   ");
             Console.WriteLine("--------------------------------");
 
-            double PrMinus;
             double Pr;
 
             // r grows by repeated addition of 0.05, so each r carries accumulated rounding.
             for (double r = r2; r <= r1; r += step)
             {
-                PrMinus = g(S, r);
-                Pr = f(S, r);
+                // Trapezoid rule over s from 1e-10 to S: 150 panels of step_s, s = S down to
+                // 0.2000000001, each g giving the pair of ends of one panel.
+                Pr = 0;
+                for (double s = S; s > step_s; s -= step_s)
+                    Pr += step_s / 2 * g(s, r);
 
-                Console.WriteLine(" {0} ,   {1}  ", PrMinus, Pr);
+                Console.WriteLine(" {0} ,   {1}  ", r, Pr);
             }
 
             Console.ReadLine();

@@ -62,4 +62,16 @@ public class PartsTests
         var printed = new Part("021").Run("5", "");
         Assert.EndsWith("\n  1 2 1 \n 1 3 3 1 \n1 4 6 4 1 \n", printed);
     }
+
+    [Fact]
+    public void Part024_TrapezoidOverS()
+    {
+        var rows = new Part("024").Run("").Split('\n').Where(line => line.Contains(" ,   "))
+            .Select(line => line.Split(',').Select(double.Parse).ToArray()).ToArray();
+        Assert.Equal(17, rows.Length);
+        Assert.Equal(new[] { 2.2, 2.65, 3.0 }, new[] { rows[0][0], rows[9][0], rows[16][0] });
+        Assert.Equal(1.570796, rows[0][1], 6);
+        Assert.Equal(1.547267, rows[9][1], 6);
+        Assert.Equal(1.397892, rows[16][1], 6);
+    }
 }
