@@ -23,7 +23,7 @@ namespace ConsoleApplication1
             h1 = 50.0;
             Console.WriteLine("Шаг интегрирования по t: ");
             // Parse throws on text that is not a number. A step of zero makes the inner loop never
-            // end, and a negative step leaves only i = 0 in the sum.
+            // end, and a negative step leaves no interior point in the sum.
             h = double.Parse(Console.ReadLine());
             Console.WriteLine();
             Console.WriteLine();
@@ -40,11 +40,11 @@ namespace ConsoleApplication1
                 // The sum is reset on every row because each H(T) is integrated again from 0.
                 res = 0.0;
                 // цикл
-                for (double i = 0.0; h >= 0 ? i <= tn : i >= tn; i += h)
-                    res += Cp(i);
-                // Trapezoid-style weighting. The loop sum already includes both end points when tn
-                // is a multiple of h, so adding their half-sum on top counts each end 1.5 times;
-                // with h = 50 and tn = 50, res = 50·(Cp(0) + Cp(50) + (Cp(0) + Cp(50))/2).
+                // Interior points only, counted by number: adding h to itself drifts past tn.
+                for (int i = 1; i < Math.Round(tn / h); i++)
+                    res += Cp(t + i * h);
+                // Trapezoid weighting: the ends carry half weight, so with h = 50 and tn = 50,
+                // res = 50·(Cp(0) + Cp(50))/2.
                 res = h * ((Cp(t) + Cp(tn)) / 2.0 + res);
                 // вывод
                 Console.WriteLine("{0}  {1:f5}  {2:f5}", tn, Cp(tn), res);

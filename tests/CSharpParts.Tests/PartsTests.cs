@@ -74,4 +74,13 @@ public class PartsTests
         Assert.Equal(1.547267, rows[9][1], 6);
         Assert.Equal(1.397892, rows[16][1], 6);
     }
+
+    [Fact]
+    public void Part026_EnthalpyByTrapezoidWithTypedStep()
+    {
+        var fine = new Part("026").Run("0.1", "");
+        Assert.Contains("\n50  2.39171  109.91260\n100  2.46573  231.63661\n", fine);
+        Assert.Contains("\n300  2.55271  735.53324\n", fine);
+        Assert.Contains("\n50  2.39171  59.79265\n", new Part("026").Run("50", ""));
+    }
 }
