@@ -15,6 +15,8 @@ Public Class PartsTests
     <Fact>
     Sub Part002_EnthalpyTable()
         Dim printed = New Part("002").Run("")
+        ' T = 0 prints whole numbers.
+        Assert.Contains("         0     0         0  ", printed)
         Assert.Contains("        50     2.39171   109.91260", printed)
         Assert.Contains("       300     2.55271   735.53324", printed)
     End Sub
@@ -86,6 +88,9 @@ Public Class PartsTests
         Assert.Contains("r = 0.8826", printed)
         Assert.Contains(" K = 6.364E-001", printed)
         Assert.StartsWith("0 1 1.00217719324107", part.Read("Output.csv"))
+        ' A negative intercept prints its own minus sign in place of " + ".
+        Dim falling = New Part("014").Write("Input.txt", "5", "10 10 10 -1.0", "10 12 12 -0.6", "9 9 10 -0.5", "10 10 11 -0.6", "8 10 10 -0.55")
+        Assert.Contains("Y = 2.16069 * X -0.99865", falling.Run(""))
     End Sub
 
     <Fact>
