@@ -43,7 +43,7 @@ Module Module1
             Loop Until Math.Abs((y1 - y) / y) <= h
             y2 = y1
             Console.WriteLine(" {0:f}  {1:f4}   {2:e1}   {3:e1}    {4}", _
-              x, y1, diff(x, y1), dy / (2 * n), 2 * n)
+              x, y1, diff(x, y1), dy / n, n)
         Next j
         Console.ReadLine()
     End Sub

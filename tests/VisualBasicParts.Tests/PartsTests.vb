@@ -71,6 +71,9 @@ Public Class PartsTests
         Assert.Equal({"2.75", "3.00", "3.25", "3.50", "3.75", "4.00"}, rows.Select(Function(l) l.Split(" "c, StringSplitOptions.RemoveEmptyEntries)(0)))
         Assert.StartsWith(" 2.75  -0.2452 ", rows(0))
         Assert.StartsWith(" 4.00  -2.3449 ", rows(5))
+        ' The last two columns are the step and the count of the finer pass that gave y.
+        Assert.EndsWith("9.8e-004    256", rows(0))
+        Assert.EndsWith("3.1e-005    8192", rows(5))
     End Sub
 
     <Fact>
