@@ -23,13 +23,13 @@ Module Module1
             File.WriteLine("{0}; {1}; {2}; ", T, x, u)
             'END Output
 
-            If (u * (u + a(x) * Step_1) < 0 And Period <= 1) Then
-                ' A turning point is where the next velocity changes sign; the first two set
-                ' Period1, the third sets Period2.
-                Period1 = T - Period1
+            If (u * (u + a(x) * Step_1) < 0 And Period < 1) Then
+                ' A turning point is where the next velocity changes sign; the first sets Period1,
+                ' the third sets Period2, one full swing later.
+                Period1 = T
                 Period = Period + 1
             ElseIf (u * (u + a(x) * Step_1) < 0 And Period < 3) Then
-                Period2 = T - Period2
+                Period2 = T
                 Period = Period + 1
             End If
             x = x + u * Step_1

@@ -49,6 +49,8 @@ Public Class PartsTests
         Dim found As New Part("009")
         Assert.Contains(" Период колебаний : 4.833", found.Run("0.5", "0", "30", ""))
         Assert.Contains("Period: 4.833", found.Read("output.csv"))
+        ' A start that is not a turning point: the period still spans the first and third.
+        Assert.Contains(" Период колебаний : 4.967", New Part("009").Run("0.5", "0.3", "30", ""))
         Dim tooShort As New Part("009")
         Assert.Contains("!Ошибка!", tooShort.Run("0.5", "0", "1", ""))
         Assert.Contains("!Error! Time interval is not valid", tooShort.Read("output.csv"))
