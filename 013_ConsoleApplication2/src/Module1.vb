@@ -25,13 +25,13 @@ Module Module1
         Console.WriteLine("{0:F2}            {1:F4}            {2:F4}", a, v, w)
         ' (0.2 - 0) / 0.01 gives about 20 steps.
         For i = 1 To (b - a) / h
-            x = u + i * h
-            ' Euler step uses t from the previous pass (zero on the first), so t must be advanced
-            ' only after this line.
+            ' Euler steps use t and x from the previous pass (zero on the first), so t and x must
+            ' be advanced only after these lines.
             v = v + h * f(t)
             w = w + h * g(x)
 
             t = a + i * h
+            x = u + i * h
             Dim h1 As Double = f(t)
             Dim h2 As Double = -g(x)
 

@@ -82,7 +82,7 @@ Public Class PartsTests
     Sub Part013_EulerSystem()
         Dim printed = New Part("013").Run("")
         Assert.Contains("0.00            1.0000            1.0000", printed)
-        Assert.Contains("0.2   1.1798   1.1787   0.7805   0.7814", printed)
+        Assert.Contains("0.2   1.1798   1.1787   0.7823   0.7814", printed)
     End Sub
 
     <Fact>
