@@ -59,11 +59,13 @@ namespace ConsoleApplication1
             integral_with_lIntegraleft = h * (integral_middle + f(a));
             integral_with_lIntegraright = h * (integral_middle + f(b));
             integral_with_lIntegratrapec = h * ((f(a) + f(b)) / 2 + integral_middle);
-            // Simpson weights: interior odd i get 4, even i get 2, ends get 1. The weighting is
-            // only Simpson's rule when n is even; an odd n makes the last panel unpaired and skews
-            // the estimate.
+            // Simpson weights: interior odd i get 4, even i get 2, ends get 1. An odd n leaves the
+            // last panel unpaired; it takes its own parabola through its midpoint in place of the
+            // weights 2 and 1 at its ends.
             IIntegrantparabola = h / 3 * (f(a) + f(b) + 2 * sum_Integral_parabola_even +
             4 * sum_Integral_parabola_odd);
+            if (n % 2 != 0)
+                IIntegrantparabola += h / 6 * (4 * f(b - h / 2) - f(b - h) - f(b));
 
             Console.WriteLine();
             Console.WriteLine();

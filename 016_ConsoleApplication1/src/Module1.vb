@@ -15,8 +15,8 @@ Module Module1
         For j = 1 To n - 1
             Si = f(a + j * h) * h
             Jsi = Jsi + Si
-            ' Even j gets weight 2 and odd j weight 4 (Simpson's rule), which is correct only when
-            ' n is even.
+            ' Even j gets weight 2 and odd j weight 4 (Simpson's rule), which pairs the panels; an
+            ' odd n's unpaired last panel is handled below.
             If (-1) ^ j > 0 Then
                 Sp = h / 3 * 2 * (f(a + j * h))
             Else
@@ -30,6 +30,8 @@ Module Module1
         F2 = Jsi + (f(a) + f(b)) * h / 2
         Jsi = Jsi + f(a) * h
         Jp = Jp + (f(a) + f(b)) * h / 3
+        ' The unpaired last panel of an odd n takes its own parabola through its midpoint.
+        If n Mod 2 <> 0 Then Jp = Jp + h / 6 * (4 * f(b - h / 2) - f(b - h) - f(b))
         Console.WriteLine()
         Console.WriteLine("Метод            Интеграл       Ошибка вычислений")
         Console.WriteLine("прямоуг.лев.     {0:F6}{1,20:E6}", Jsi, p - Jsi)

@@ -11,6 +11,8 @@ public class PartsTests
         Assert.Contains("Прямоуг. прав.    0.950000", printed);
         Assert.Contains("Трапеции          1.116667", printed);
         Assert.Contains("Парабол           1.100000", printed);
+        // An odd count's unpaired last panel takes its own parabola.
+        Assert.Contains("Парабол           1.099241", new Part("004").Run("5", ""));
     }
 
     [Fact]

@@ -105,6 +105,8 @@ Public Class PartsTests
         Assert.Contains("прямоуг.прав.    0.950000", printed)
         Assert.Contains("трапеций         1.116667", printed)
         Assert.Contains("парабол          1.100000", printed)
+        ' An odd count's unpaired last panel takes its own parabola.
+        Assert.Contains("парабол          1.099241", New Part("016").Run("5", ""))
     End Sub
 
     <Fact>
