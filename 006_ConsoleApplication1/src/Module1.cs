@@ -37,20 +37,28 @@ namespace ConsoleApplication1
             {
                 Console.WriteLine(" Введите перестановку:");
                 var x = Console.ReadLine();
-                // n separators mean n+1 numbers. A doubled, leading or trailing space leaves an
-                // empty piece that int.Parse rejects.
+                if (x == null)
+                    return;
+                // n separators mean n+1 numbers, so the empty pieces of doubled, leading or
+                // trailing spaces are dropped first.
+                x = string.Join(" ", x.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries));
                 var n = number(x, " ");
                 var a = new int[n + 1];
                 int i, j;
+                var read = true;
                 checked
                 {
                     var loopTo = n - 1;
                     for (i = 0; i <= loopTo; i++)
                     {
-                        a[i] = int.Parse(x.Substring(0, x.IndexOf(" ")));
+                        read &= int.TryParse(x.Substring(0, x.IndexOf(" ")), out a[i]);
                         x = x.Substring(x.IndexOf(" ") + 1);
                     }
-                    a[n] = int.Parse(x);
+                    if (!(read & int.TryParse(x, out a[n])))
+                    {
+                        Console.WriteLine(" Введите целые числа через пробел");
+                        continue;
+                    }
                     var q = 0;
                     var loopTo1 = n;
                     // Every swap removes exactly one inversion, so q equals the inversion count

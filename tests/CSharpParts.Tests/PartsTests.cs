@@ -21,6 +21,9 @@ public class PartsTests
         // The part asks for permutations until input ends; each verdict waits for an Enter.
         var printed = new Part("006").Run("3 1 2", "", "2 1 3", "");
         Assert.Contains(" Четная перестановка\n Введите перестановку:\n Нечетная перестановка", printed);
+        // Doubled and trailing spaces are dropped; a line that is not numbers is asked for again.
+        var loose = new Part("006").Run("3  1 2 ", "", "3 x 2", "2 1 3", "");
+        Assert.Contains(" Четная перестановка\n Введите перестановку:\n Введите целые числа через пробел\n Введите перестановку:\n Нечетная", loose);
     }
 
     [Fact]
