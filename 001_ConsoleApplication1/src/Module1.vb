@@ -15,6 +15,7 @@ Module Module1
         text()
         While True
             L_expression = Console.ReadLine
+            If L_expression Is Nothing Then Exit Sub
             ' The opening scan cuts L_expression down, so the closing scan needs its own copy of
             ' the full line.
             Dim L_str As String = L_expression

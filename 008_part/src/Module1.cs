@@ -48,6 +48,8 @@ namespace Скобки
             while (true)
             {
                 string line = Console.ReadLine();
+                if (line == null)
+                    return;
                 // Two copies are kept because Position shortens each one independently, one for
                 // "(" and one for ")".
                 string line1 = line;
