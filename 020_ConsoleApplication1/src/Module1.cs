@@ -25,8 +25,8 @@ namespace ConsoleApplication1
             {
                 double temperature = kV + (i * tStep);
                 double level = 0.0;
-                double energySum = term;
-                double partitionSum = expTerm;
+                double energySum = 0.0;
+                double partitionSum = 0.0;
                 do
                 {
                     // Level energy (v + 1/2)·hc·ν in erg, with hc = 1.986E-16 erg·cm and k =
