@@ -36,6 +36,7 @@ Module Module1
                 s = s.Substring(n + 1)
             Next
         Next
+        objSR.Close()
         ' Columns of the first must equal rows of the second: 2x3 times 3x4 gives 2x4.
         If MK(0) <> NM(1) Then
             Console.WriteLine("    ERROR!!!")
@@ -49,7 +50,6 @@ Module Module1
                     Next
                 Next
             Next
-            objSR.Close()
             Dim I_R As New StreamWriter("mult.txt")
             I_R.WriteLine(" Произведение матриц равно:")
             I_R.WriteLine()
