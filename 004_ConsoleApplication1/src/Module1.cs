@@ -25,14 +25,14 @@ namespace ConsoleApplication1
             // flips the sign.
             h = (b - a) / n;
             int i;
-            double integral_middle, integral_with_lIntegraleft, integral_with_lIntegraright,
-            integral_with_lIntegratrapec, IIntegrantparabola, Integral_exact, x,
-            sum_Integral_parabola_odd,
-            sum_Integral_parabola_even;
+            double integral_middle, integral_left, integral_right,
+            integral_trapezoid, integral_parabola, integral_exact, x,
+            sum_parabola_odd,
+            sum_parabola_even;
 
             integral_middle = 0;
-            sum_Integral_parabola_even = 0;
-            sum_Integral_parabola_odd = 0;
+            sum_parabola_even = 0;
+            sum_parabola_odd = 0;
 
             // Interior nodes only, i = 1..n-1; endpoints a and b are added separately in each
             // formula. With n = 1 the loop never runs.
@@ -44,42 +44,42 @@ namespace ConsoleApplication1
 
                 if (i % 2 == 0)
                 {
-                    sum_Integral_parabola_even = sum_Integral_parabola_even + f(x);
+                    sum_parabola_even = sum_parabola_even + f(x);
                 }
                 else
                 {
-                    sum_Integral_parabola_odd = sum_Integral_parabola_odd + f(x);
+                    sum_parabola_odd = sum_parabola_odd + f(x);
                 }
             }
 
             // Exact value ln(1.5) - ln(0.5) = ln 3.
-            Integral_exact = Math.Log(b) - Math.Log(a);
+            integral_exact = Math.Log(b) - Math.Log(a);
             // Left rectangles use nodes 0..n-1, so f(a) is added to the interior sum; right
             // rectangles use nodes 1..n with f(b).
-            integral_with_lIntegraleft = h * (integral_middle + f(a));
-            integral_with_lIntegraright = h * (integral_middle + f(b));
-            integral_with_lIntegratrapec = h * ((f(a) + f(b)) / 2 + integral_middle);
+            integral_left = h * (integral_middle + f(a));
+            integral_right = h * (integral_middle + f(b));
+            integral_trapezoid = h * ((f(a) + f(b)) / 2 + integral_middle);
             // Simpson weights: interior odd i get 4, even i get 2, ends get 1. An odd n leaves the
             // last panel unpaired; it takes its own parabola through its midpoint in place of the
             // weights 2 and 1 at its ends.
-            IIntegrantparabola = h / 3 * (f(a) + f(b) + 2 * sum_Integral_parabola_even +
-            4 * sum_Integral_parabola_odd);
+            integral_parabola = h / 3 * (f(a) + f(b) + 2 * sum_parabola_even +
+            4 * sum_parabola_odd);
             if (n % 2 != 0)
-                IIntegrantparabola += h / 6 * (4 * f(b - h / 2) - f(b - h) - f(b));
+                integral_parabola += h / 6 * (4 * f(b - h / 2) - f(b - h) - f(b));
 
             Console.WriteLine();
             Console.WriteLine();
             Console.WriteLine();
             Console.WriteLine("Метод             Интеграл        Ошибка вычисления");
-            Console.WriteLine("Прямоуг. лев.     {0:f6}           {1:E6}", integral_with_lIntegraleft,
-            Integral_exact -
-                integral_with_lIntegraleft);
-            Console.WriteLine("Прямоуг. прав.    {0:f6}           {1,14:E6}", integral_with_lIntegraright,
-            Integral_exact - integral_with_lIntegraright);
-            Console.WriteLine("Трапеции          {0:f6}           {1:E6}", integral_with_lIntegratrapec,
-                              Integral_exact - integral_with_lIntegratrapec);
-            Console.WriteLine("Парабол           {0:f6}           {1,14:E6}", IIntegrantparabola,
-                              Integral_exact - IIntegrantparabola);
+            Console.WriteLine("Прямоуг. лев.     {0:f6}           {1:E6}", integral_left,
+            integral_exact -
+                integral_left);
+            Console.WriteLine("Прямоуг. прав.    {0:f6}           {1,14:E6}", integral_right,
+            integral_exact - integral_right);
+            Console.WriteLine("Трапеции          {0:f6}           {1:E6}", integral_trapezoid,
+                              integral_exact - integral_trapezoid);
+            Console.WriteLine("Парабол           {0:f6}           {1,14:E6}", integral_parabola,
+                              integral_exact - integral_parabola);
             Console.ReadLine();
 
         }
