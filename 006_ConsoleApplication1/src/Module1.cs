@@ -12,11 +12,11 @@ namespace ConsoleApplication1
         /// </summary>
         public static int number(string x, string character)
         {
-            var n = default(int);
+            int n = 0;
             while (!(x.IndexOf(character) == -1))
             {
-                n = checked(n + 1);
-                x = x.Substring(checked(x.IndexOf(character) + 1));
+                n++;
+                x = x.Substring(x.IndexOf(character) + 1);
             }
 
             return n;
@@ -48,8 +48,7 @@ namespace ConsoleApplication1
                 var read = true;
                 checked
                 {
-                    var loopTo = n - 1;
-                    for (i = 0; i <= loopTo; i++)
+                    for (i = 0; i <= n - 1; i++)
                     {
                         read &= int.TryParse(x.Substring(0, x.IndexOf(" ")), out a[i]);
                         x = x.Substring(x.IndexOf(" ") + 1);
@@ -60,14 +59,12 @@ namespace ConsoleApplication1
                         continue;
                     }
                     var q = 0;
-                    var loopTo1 = n;
                     // Every swap removes exactly one inversion, so q equals the inversion count
                     // and its parity is the permutation's sign. For "3 1 2", q is 2, which is
                     // even.
-                    for (i = loopTo1; i >= 0; i -= 1)
+                    for (i = n; i >= 0; i -= 1)
                     {
-                        var loopTo2 = i;
-                        for (j = 1; j <= loopTo2; j++)
+                        for (j = 1; j <= i; j++)
                         {
                             if (!(a[j] >= a[j - 1]))
                             {
