@@ -53,7 +53,7 @@ namespace Скобки
                 // Two copies are kept because Position shortens each one independently, one for
                 // "(" and one for ")".
                 string line1 = line;
-                if (Amount(line, ("(")) != Amount(line1, (")")))
+                if (Amount(line, "(") != Amount(line1, ")"))
                 {
                     Console.WriteLine(" Различное количество скобок");
                     Console.WriteLine("Нажмите Enter чтобы продолжить работу");
@@ -63,7 +63,7 @@ namespace Скобки
                 else
                 {
                     // Both counts are always evaluated, because the operator is non-short-circuit.
-                    if ((Amount(line, "(")) == 0 & Amount(line1, ")") == 0)
+                    if (Amount(line, "(") == 0 & Amount(line1, ")") == 0)
                     {
                         Console.WriteLine(" В строке нет скобок");
                         Console.WriteLine("Нажмите Enter чтобы продолжить работу");
@@ -72,14 +72,14 @@ namespace Скобки
                     }
                     else
                     {
-                        if ((Amount(line, "(")) == (Amount(line1, ")")))
+                        if (Amount(line, "(") == Amount(line1, ")"))
                         {
-                            int line_size = Amount(line, "(");
-                            bool id = true;
+                            int bracket_count = Amount(line, "(");
+                            bool correct = true;
                             int open = 0, close = 0;
                             // Runs once for each "(" pair, and each iteration consumes one "("
                             // from line and one ")" from line1.
-                            for (int i = 1, loopTo = line_size; i <= loopTo; i++)
+                            for (int i = 1; i <= bracket_count; i++)
                             {
                                 // Each offset counts from just after the previous bracket of the
                                 // same kind, so offsets + 1 summed give the k-th bracket's position
@@ -87,9 +87,9 @@ namespace Скобки
                                 open += Position(ref line, "(") + 1;
                                 close += Position(ref line1, ")") + 1;
                                 if (open > close)
-                                    id = false;
+                                    correct = false;
                             }
-                            if (!id)
+                            if (!correct)
                             {
                                 Console.WriteLine(" Неправильное расположение скобок");
                                 Console.WriteLine("Нажмите Enter чтобы продолжить работу");
