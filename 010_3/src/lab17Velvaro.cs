@@ -17,9 +17,9 @@ namespace Задание_3
             maxTemperature = 2000.0;
             step = 100.0;
             term = 0.0;
-            partitionSum = term;
+            partitionSum = 0.0;
             energyTerm = 0.0;
-            energySum = energyTerm;
+            energySum = 0.0;
             int level = 0;
             int frequencyIndex = 0;
             do
@@ -30,7 +30,7 @@ namespace Задание_3
                 // With 100 to 2000 in steps of 100 this gives 19, so the inclusive loop prints 20
                 // rows.
                 int stepCount = checked((int)Math.Round((maxTemperature - minTemperature) / step));
-                for (int stepIndex = 0; stepIndex <= stepCount; stepIndex = checked(stepIndex + 1))
+                for (int stepIndex = 0; stepIndex <= stepCount; stepIndex++)
                 {
                     // Temperature comes from the index rather than by adding step repeatedly, so
                     // each row lands exactly on a multiple of 100.
@@ -41,20 +41,20 @@ namespace Задание_3
                     do
                     {
                         // 1.986e-16 = h*c (erg*cm), 1.381e-16 = k (erg/K)
-                        term = Math.Exp((checked(0 - level) - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
+                        term = Math.Exp((-level - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
                         partitionSum += term;
                         // Each level's energy (v + 1/2)·hcν is weighted by its Boltzmann factor.
                         energyTerm = (level + 0.5) * 1.986e-16 * frequencies[frequencyIndex]
-                                     * Math.Exp((checked(0 - level) - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
+                                     * Math.Exp((-level - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
                         energySum += energyTerm;
-                        level = checked(level + 1);
+                        level++;
                     } while (!(term < 1e-06));
                     meanEnergy = energySum / partitionSum;
                     // Dividing by h*c expresses the mean energy in wavenumbers.
                     Console.WriteLine(" {0,-4}  |       {1,-9:F4}            | {2:E}", temperature, partitionSum, meanEnergy / 1.986e-16);
                 }
                 Console.ReadLine();
-                frequencyIndex = checked(frequencyIndex + 1);
+                frequencyIndex++;
             } while (frequencyIndex <= 2);
             Console.ReadLine();
             Console.Clear();
