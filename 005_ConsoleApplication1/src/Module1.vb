@@ -27,7 +27,7 @@ Module Module1
         Dim D_T As Double       'Дисперсия T
         Dim DHv As Double       'Теплота испарения
         Dim A As Double, B As Double, r As Double    'Коэф наклона прямой, cвободный член прямой, коэф корреляции
-        Dim Xi As Double, T() As Double, P() As Double
+        Dim Xi As Double, P() As Double
 
 
         'Считываем количество точек из файла
@@ -37,18 +37,18 @@ Module Module1
 
 
         'Объявляем массивы
-        ReDim T(k - 1)
+        ReDim P(k - 1)
         Dim X(k - 1) As Double
         Dim Y() As Double
 
 
-        'Считываем температуры в X(), давление в T()
+        'Считываем температуры в X(), давление в P()
         For i = 0 To k - 1
 
             s = F_in.ReadLine
             ' Each line must be "temperature;pressure"; a line without ";" makes Substring throw.
             X(i) = Double.Parse(s.Substring(0, s.IndexOf(";")))   'Заполняем массив Х для вывода
-            T(i) = Double.Parse(s.Substring(s.IndexOf(";") + 1))   'Заполняем массив T для пересчёта
+            P(i) = Double.Parse(s.Substring(s.IndexOf(";") + 1))   'Заполняем массив P для пересчёта
 
         Next i
 
@@ -61,7 +61,7 @@ Module Module1
 
             Av_T = Av_T + f(X(i))
             ' The same 0.8403 appears in every g call, so change all of them together.
-            Av_P = Av_P + g(T(i), X(i), 0.8403)    'В степень 0.8403 возводим Tс Тс=647,096К-температура в критической точки
+            Av_P = Av_P + g(P(i), X(i), 0.8403)    'В степень 0.8403 возводим Tс Тс=647,096К-температура в критической точки
 
         Next i
 
@@ -74,14 +74,14 @@ Module Module1
         ReDim Y(4)
         For i = 0 To k - 1
 
-            cov_T_P = cov_T_P + ((f(X(i)) - Av_T) * (g(T(i), X(i), 0.8403) - Av_P))  'Ковариация
+            cov_T_P = cov_T_P + ((f(X(i)) - Av_T) * (g(P(i), X(i), 0.8403) - Av_P))  'Ковариация
             D_T = D_T + (f(X(i)) - Av_T) ^ 2   'Дисперсия
 
             Y(0) = Y(0) + f(X(i))
             Y(1) = Y(1) + f(X(i)) ^ 2
-            Y(2) = Y(2) + g(T(i), X(i), 0.8403)
-            Y(3) = Y(3) + g(T(i), X(i), 0.8403) ^ 2
-            Y(4) = Y(4) + f(X(i)) * g(T(i), X(i), 0.8403)
+            Y(2) = Y(2) + g(P(i), X(i), 0.8403)
+            Y(3) = Y(3) + g(P(i), X(i), 0.8403) ^ 2
+            Y(4) = Y(4) + f(X(i)) * g(P(i), X(i), 0.8403)
 
         Next i
 
@@ -110,8 +110,8 @@ Module Module1
 
         For i = 0 To k - 1
             Console.WriteLine("{0,3}  {1,7:f2}  {2:f5}   {3:f4}    {4:f4}   {5:f6}", i + 1,
-                               X(i) + 273.15, f(X(i)), g(T(i), X(i), 0.8403),
-                               (A / (X(i) + 273.15) + B), g(T(i), X(i), 0.8403) - (A / (X(i) + 273.15) + B))
+                               X(i) + 273.15, f(X(i)), g(P(i), X(i), 0.8403),
+                               (A / (X(i) + 273.15) + B), g(P(i), X(i), 0.8403) - (A / (X(i) + 273.15) + B))
         Next i
         Console.WriteLine()
         Console.WriteLine()
