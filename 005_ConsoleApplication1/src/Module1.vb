@@ -27,7 +27,7 @@ Module Module1
         Dim D_T As Double       'Дисперсия T
         Dim DHv As Double       'Теплота испарения
         Dim A As Double, B As Double, r As Double    'Коэф наклона прямой, cвободный член прямой, коэф корреляции
-        Dim Xi As Double, P() As Double
+        Dim P() As Double
 
 
         'Считываем количество точек из файла

@@ -16,22 +16,20 @@ Module Module1
         Dim A As Double, _
             B As Double, _
             DH As Double, _
-            r As Double, _
-            SS As Double, _
-            T As Double
+            r As Double
 
         Dim s As String
 
         Dim inF As New System.IO.StreamReader("data.csv")
 
         ' The first line holds the point count. Zero makes the averages NaN.
-        Dim N As Integer = Integer.Parse(inf.ReadLine())
+        Dim N As Integer = Integer.Parse(inF.ReadLine())
 
         Dim X(N - 1) As Double
         Dim Y(N - 1) As Double
         Dim ip As Integer
         For ip = 0 To (N - 1)
-            s = inf.ReadLine
+            s = inF.ReadLine
 
             ' Each line needs a ";" between the temperature and the pressure. Without one,
             ' Substring throws.
