@@ -49,25 +49,22 @@ Module Module1
 
 
         'http://www.statuprimer.com/general-informacia/statisticheskij-analiz-znacheniya-koefficiera-korrelacii
-        r0 = Math.Abs((n * Sxy - Sx * Sy) / Math.Sqrt((n * SX2 - Sx ^ 2) * (n * Syy - Sy ^ 2)))
+        R0 = Math.Abs((n * Sxy - Sx * Sy) / Math.Sqrt((n * SX2 - Sx ^ 2) * (n * Syy - Sy ^ 2)))
 
-        ' r0 has already used the raw sums; from here on, Sx and Sy hold the means.
-        Sx = Sx / n
-        Sy = Sy / n
+        Xmid = Sx / n
+        Ymid = Sy / n
 
         Sxx = 0
         Sxy = 0
 
-        ' Sxx gathers cross deviations and Sxy gathers squared deviations, so a = Sxx / Sxy is the
-        ' least-squares slope.
         For i = 1 To n
-            Sxx += (Rmass(i) - Sx) * (Vmass(i) - Sy)
-            Sxy += (Rmass(i) - Sx) ^ 2
+            Sxy += (Rmass(i) - Xmid) * (Vmass(i) - Ymid)
+            Sxx += (Rmass(i) - Xmid) ^ 2
         Next i
 
         'Математическая статистика 26.8
-        a = (Sxx / Sxy)
-        b = Sy - a * Sx
+        a = (Sxy / Sxx)
+        b = Ymid - a * Xmid
         Console.WriteLine("Уравнение прямой:")
         Console.WriteLine()
         ' A negative b prints its own minus sign.
