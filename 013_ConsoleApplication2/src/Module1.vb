@@ -32,10 +32,10 @@ Module Module1
 
             t = a + i * h
             x = u + i * h
-            Dim h1 As Double = f(t)
-            Dim h2 As Double = -g(x)
+            Dim wExact As Double = f(t)
+            Dim vExact As Double = -g(x)
 
-            Console.WriteLine("{0}   {1:F4}   {2:F4}   {3:F4}   {4:F4}", t, v, h2, w, h1)
+            Console.WriteLine("{0}   {1:F4}   {2:F4}   {3:F4}   {4:F4}", t, v, vExact, w, wExact)
         Next
         Console.ReadLine()
     End Sub
