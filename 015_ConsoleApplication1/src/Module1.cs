@@ -14,7 +14,7 @@ namespace ConsoleApplication1
             n = int.Parse(SR.ReadLine());
             // The array holds exactly n values; the last one is read separately because it has no
             // trailing semicolon.
-            array = new int[(n - 1) + 1];
+            array = new int[n];
             str = SR.ReadLine();
             for (i = 0; i <= n - 2; i++)
                 {
@@ -27,7 +27,6 @@ namespace ConsoleApplication1
             }
             array[n - 1] = int.Parse(str);
             Console.WriteLine("{0},", array[n - 1]);
-            int verify;
             // Each of the n-1 passes moves the largest remaining value to the end, so that many
             // passes always finish the sort.
             for (i = 0; i <= n - 2; i++)
@@ -40,8 +39,8 @@ namespace ConsoleApplication1
                         array[j - 1] = temp;
                     }
             }
-            for (verify = 0; verify <= n - 1; verify++)
-                Console.Write("{0},", array[verify]);
+            for (i = 0; i <= n - 1; i++)
+                Console.Write("{0},", array[i]);
             SR.Close();
             Console.ReadLine();
         }
