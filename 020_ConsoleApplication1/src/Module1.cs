@@ -10,7 +10,7 @@ namespace ConsoleApplication1
         {
             double term = 0.0;
             double expTerm = 0.0;
-            double kV = 100.0;
+            double tStart = 100.0;
             double tEnd = 2000.0;
             double tStep = 100.0;
             double frequency = 100.0;
@@ -20,10 +20,10 @@ namespace ConsoleApplication1
             Console.WriteLine("-----------------------------------------");
             // (2000 − 100) / 100 gives 19, so the loop prints 20 rows, for 100 K through 2000 K
             // inclusive.
-            int steps = checked((int) Math.Round((tEnd - kV) / tStep));
+            int steps = checked((int) Math.Round((tEnd - tStart) / tStep));
             for (int i = 0; i <= steps; i++)
             {
-                double temperature = kV + (i * tStep);
+                double temperature = tStart + (i * tStep);
                 double level = 0.0;
                 double energySum = 0.0;
                 double partitionSum = 0.0;
