@@ -30,10 +30,8 @@ namespace ConsoleApplication1
             Console.WriteLine("   T        Cp        H(t)");
             Console.WriteLine("-------------------------------------");
             // 300 / 50 gives 6, so there are 7 table rows, for T = 0, 50, ..., 300.
-            int loopTo = (int)Math.Round(tmax / h1);
-
             // цикл
-            for (n = 0; n <= loopTo; n++)
+            for (n = 0; n <= Math.Round(tmax / h1); n++)
             {
                 // Подсчет H(T)
                 tn = t + n * h1;
