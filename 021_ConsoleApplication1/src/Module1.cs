@@ -9,11 +9,11 @@ namespace ConsoleApplication1
         public static long number(string x)
         {
             long numberRet = default;
-            while ((Operators.CompareString(x, "", false) != 0))
+            while (x != "")
             {
                 x = x.Substring(1);
                 // checked makes the count throw OverflowException instead of wrapping.
-                numberRet = checked((long)(numberRet + 1L));
+                numberRet = checked(numberRet + 1L);
             }
 
             return numberRet;
@@ -21,16 +21,15 @@ namespace ConsoleApplication1
 
         public static string Space(long n)
         {
-            string countRet = "";
+            string spaceRet = "";
 
             if (n == 0L)
                 return "";
 
             // Для 0 - пустая строка
-            var loopTo = n - 1L;
-            for (long i = 0L; i <= loopTo; i++)
-                countRet = countRet + " ";
-            return countRet;
+            for (long i = 0L; i <= n - 1L; i++)
+                spaceRet = spaceRet + " ";
+            return spaceRet;
         }
 
         [STAThread]
@@ -42,58 +41,44 @@ namespace ConsoleApplication1
             Console.WriteLine();
             // One text line per row; entries start null, and concatenating onto null in C# yields
             // just the appended text.
-            var rows = new string[checked((int)(steps - 1L) + 1)];
+            var rows = new string[steps];
             long max_length;									// Длина максимаотного дерева Паскаля
             // prev holds the previous row and is sized for the longest row, so it can be reused
             // for every row.
-            var prev = new long[checked((int)(steps - 1L) + 1)];
-            long curr_st = 0L;                                      // Для текущей ступени индексов
-            var loopTo = steps - 1L;
-            for (var i = curr_st; i <= loopTo; i++)					// Для каждой ступени
+            var prev = new long[steps];
+            for (long i = 0L; i <= steps - 1L; i++)					// Для каждой ступени
             {
                 // A fresh array is needed because each inner value reads prev[j] and prev[j-1],
                 // which must not be overwritten mid-row.
-                var row = new long[checked((int)i + 1)];						// Текущая ступень
-                var loopTo1 = i;                                                // Построение текущей ступени
-                for (long j = 0L; j <= loopTo1; j++)
+                var row = new long[i + 1];						// Текущая ступень
+                for (long j = 0L; j <= i; j++)                                  // Построение текущей ступени
                 {
                     if (j == 0L | j == i)                                                // Равна 1 по краям ступени
-                        row[(int)j] = 1L;
+                        row[j] = 1L;
                     else
                         checked
                         {
                             // checked turns an overflow of long on large rows into an
                             // OverflowException.
-                            row[(int)j] = prev[(int)j] + prev[(int)(j - 1L)];       // elem = элемент предыдущей ступени + предыдущий от него
+                            row[j] = prev[j] + prev[j - 1L];       // elem = элемент предыдущей ступени + предыдущий от него
                         }
                 }
 
                 // Copy only after the whole row is built, for the reason above.
-                var loopTo2 = i;                                                // Текущая ступень в предыдущую ступень
-                for (long j = 0L; j <= loopTo2; j++)
-                {
-                    checked
-                    {
-                        prev[(int)j] = row[(int)j];
-                    }
-                }
+                for (long j = 0L; j <= i; j++)                                  // Текущая ступень в предыдущую ступень
+                    prev[j] = row[j];
 
-                var loopTo3 = i;                                                // Вывод текущей ступени
-                for (long j = 0L; j <= loopTo3; j++)
+                for (long j = 0L; j <= i; j++)                                  // Вывод текущей ступени
                 {
-                    checked
-                    {
-                        // Every number is followed by one space, e.g. row 3 becomes "1 3 3 1 "
-                        // with length 8.
-                        rows[(int)i] = rows[(int)i] + Conversions.ToString(row[(int)j]) + " ";
-                    }
+                    // Every number is followed by one space, e.g. row 3 becomes "1 3 3 1 "
+                    // with length 8.
+                    rows[i] = rows[i] + Conversions.ToString(row[j]) + " ";
                 }
             }         // Предварительная формула
 
             // The last row is the widest, e.g. with 5 rows "1 4 6 4 1 " has length 10.
-            max_length = number(rows[checked((int)(steps - 1L))]);					// Получение длины последней (максимальной) ступени
-            var loopTo4 = checked((int)(steps - 1L));
-            for (int i = 0; i <= loopTo4; i++)				// Для каждой ступени
+            max_length = number(rows[steps - 1L]);					// Получение длины последней (максимальной) ступени
+            for (int i = 0; i <= steps - 1L; i++)				// Для каждой ступени
             {
                 // Left padding is half the width difference, rounded down: (10 - 8) / 2 = 1 space
                 // for "1 3 3 1 ".
