@@ -41,11 +41,11 @@ namespace ConsoleApplication1
             Console.WriteLine();
             // One text line per row; entries start null, and concatenating onto null in C# yields
             // just the appended text.
-            var rows = new string[steps];
+            var rows = new string[checked((int)steps)];
             long max_length;									// Длина максимаотного дерева Паскаля
             // prev holds the previous row and is sized for the longest row, so it can be reused
             // for every row.
-            var prev = new long[steps];
+            var prev = new long[checked((int)steps)];
             for (long i = 0L; i <= steps - 1L; i++)					// Для каждой ступени
             {
                 // A fresh array is needed because each inner value reads prev[j] and prev[j-1],
