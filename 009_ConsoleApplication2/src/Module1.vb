@@ -7,7 +7,7 @@ Module Module1
         Return -2 * Math.Exp(-x) * (1 - Math.Exp(-x))
     End Function
     Sub Main()
-        Dim T, x, u, Period1, Period2, Step_1, t_end, Period As Double
+        Dim T, x, u, Period1, Period2, Step_1, t_end, Turns As Double
         Dim File As New System.IO.StreamWriter("output.csv")
 
         Console.WriteLine("Введите необходимые данные:")
@@ -23,21 +23,21 @@ Module Module1
             File.WriteLine("{0}; {1}; {2}; ", T, x, u)
             'END Output
 
-            If (u * (u + a(x) * Step_1) < 0 And Period < 1) Then
+            If (u * (u + a(x) * Step_1) < 0 And Turns < 1) Then
                 ' A turning point is where the next velocity changes sign; the first sets Period1,
                 ' the third sets Period2, one full swing later.
                 Period1 = T
-                Period = Period + 1
-            ElseIf (u * (u + a(x) * Step_1) < 0 And Period < 3) Then
+                Turns = Turns + 1
+            ElseIf (u * (u + a(x) * Step_1) < 0 And Turns < 3) Then
                 Period2 = T
-                Period = Period + 1
+                Turns = Turns + 1
             End If
             x = x + u * Step_1
             ' This uses the new x, so swapping these two lines changes the integration scheme.
             u = u + a(x) * Step_1
             T = T + Step_1
         End While
-        If (Period = 3) Then
+        If (Turns = 3) Then
             Console.WriteLine(" Период колебаний : {0}", Period2 - Period1)
             File.WriteLine("Period: {0}", Period2 - Period1)
         Else
