@@ -30,13 +30,13 @@ Module Module1
         Return x
     End Function
     Sub Main()
-        Dim a, b, h, a1 As Double
+        Dim a, b, h, t As Double
         Dim t1 As Double = 1, t0 As Double = 0
         h = 0.1 : a = 0.9 : b = 1
         ' 1/0.1 gives 10, so 11 rows; t=i*h avoids drift from repeated adding.
         For i = 0 To (t1 - t0) / h
-            a1 = t0 + i * h
-            Console.WriteLine("{0:F1}  {1:F5}  {2:F5} ", a1, D(a, b, a1), K(a, a1))
+            t = t0 + i * h
+            Console.WriteLine("{0:F1}  {1:F5}  {2:F5} ", t, D(a, b, t), K(a, t))
         Next
         Console.ReadLine()
     End Sub
