@@ -45,7 +45,7 @@ namespace Задача_6.Belsadex
             r1 = 3d;
             r2 = 2.2d;
             step = 0.05d;
-            step_s = (0.2d);
+            step_s = 0.2d;
             Console.WriteLine("Шаг интегрирования по s:   {0:F2}", step_s);
             Console.WriteLine();
             Console.WriteLine("     r            P(r)   ");
