@@ -2,7 +2,7 @@ Module Module1
     Const k = -2.08
     Private p As Double = 2
     Function f(ByVal x As Double) As Double
-        Return (p ^ 4) * 256 * (x ^ 5) / (1 - x) / ((4 * x + 1) ^ 4) - 0.0083176377110267088
+        Return (p ^ 4) * 256 * (x ^ 5) / (1 - x) / ((4 * x + 1) ^ 4) - 10 ^ k
     End Function
     Sub Main()
         Dim z As Double
