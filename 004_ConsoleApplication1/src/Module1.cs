@@ -25,12 +25,12 @@ namespace ConsoleApplication1
             // flips the sign.
             h = (b - a) / n;
             int i;
-            double integral_middle, integral_left, integral_right,
+            double sum_interior, integral_left, integral_right,
             integral_trapezoid, integral_parabola, integral_exact, x,
             sum_parabola_odd,
             sum_parabola_even;
 
-            integral_middle = 0;
+            sum_interior = 0;
             sum_parabola_even = 0;
             sum_parabola_odd = 0;
 
@@ -40,7 +40,7 @@ namespace ConsoleApplication1
             {
 
                 x = a + i * h;
-                integral_middle = integral_middle + f(x);
+                sum_interior = sum_interior + f(x);
 
                 if (i % 2 == 0)
                 {
@@ -56,9 +56,9 @@ namespace ConsoleApplication1
             integral_exact = Math.Log(b) - Math.Log(a);
             // Left rectangles use nodes 0..n-1, so f(a) is added to the interior sum; right
             // rectangles use nodes 1..n with f(b).
-            integral_left = h * (integral_middle + f(a));
-            integral_right = h * (integral_middle + f(b));
-            integral_trapezoid = h * ((f(a) + f(b)) / 2 + integral_middle);
+            integral_left = h * (sum_interior + f(a));
+            integral_right = h * (sum_interior + f(b));
+            integral_trapezoid = h * ((f(a) + f(b)) / 2 + sum_interior);
             // Simpson weights: interior odd i get 4, even i get 2, ends get 1. An odd n leaves the
             // last panel unpaired; it takes its own parabola through its midpoint in place of the
             // weights 2 and 1 at its ends.
