@@ -7,13 +7,13 @@ Module Module1
         Return -2 * Math.Exp(-x) * (1 - Math.Exp(-x))
     End Function
     Sub Main()
-        Dim T, x, u, Period1, Period2, Step_1, t_end, Turns As Double
+        Dim T, x, u, Period1, Period2, dt, t_end, Turns As Double
         Dim File As New System.IO.StreamWriter("output.csv")
 
         Console.WriteLine("Введите необходимые данные:")
         Console.Write(" х 0 = ") : x = Double.Parse(Console.ReadLine())
         Console.Write("u0 = ") : u = Double.Parse(Console.ReadLine())
-        Console.Write("шаг по времени: = ") : Step_1 = 0.001
+        Console.Write("шаг по времени: = ") : dt = 0.001
         Console.Write(" кон _t = ") : t_end = Double.Parse(Console.ReadLine())
         Console.WriteLine()
         File.WriteLine("t; x(t); u(t)")
@@ -23,19 +23,19 @@ Module Module1
             File.WriteLine("{0}; {1}; {2}; ", T, x, u)
             'END Output
 
-            If (u * (u + a(x) * Step_1) < 0 And Turns < 1) Then
+            If (u * (u + a(x) * dt) < 0 And Turns < 1) Then
                 ' A turning point is where the next velocity changes sign; the first sets Period1,
                 ' the third sets Period2, one full swing later.
                 Period1 = T
                 Turns = Turns + 1
-            ElseIf (u * (u + a(x) * Step_1) < 0 And Turns < 3) Then
+            ElseIf (u * (u + a(x) * dt) < 0 And Turns < 3) Then
                 Period2 = T
                 Turns = Turns + 1
             End If
-            x = x + u * Step_1
+            x = x + u * dt
             ' This uses the new x, so swapping these two lines changes the integration scheme.
-            u = u + a(x) * Step_1
-            T = T + Step_1
+            u = u + a(x) * dt
+            T = T + dt
         End While
         If (Turns = 3) Then
             Console.WriteLine(" Период колебаний : {0}", Period2 - Period1)
