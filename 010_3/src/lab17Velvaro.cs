@@ -29,8 +29,7 @@ namespace Задание_3
                 Console.WriteLine("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _");
                 // With 100 to 2000 in steps of 100 this gives 19, so the inclusive loop prints 20
                 // rows.
-                int stepCount = checked((int)Math.Round((maxTemperature - minTemperature) / step));
-                for (int stepIndex = 0; stepIndex <= stepCount; stepIndex++)
+                for (int stepIndex = 0; stepIndex <= Math.Round((maxTemperature - minTemperature) / step); stepIndex++)
                 {
                     // Temperature comes from the index rather than by adding step repeatedly, so
                     // each row lands exactly on a multiple of 100.

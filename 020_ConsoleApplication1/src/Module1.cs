@@ -20,10 +20,9 @@ namespace ConsoleApplication1
             Console.WriteLine("-----------------------------------------");
             // (2000 − 100) / 100 gives 19, so the loop prints 20 rows, for 100 K through 2000 K
             // inclusive.
-            int steps = checked((int) Math.Round((tEnd - tStart) / tStep));
-            for (int i = 0; i <= steps; i++)
+            for (int i = 0; i <= Math.Round((tEnd - tStart) / tStep); i++)
             {
-                double temperature = tStart + (i * tStep);
+                double temperature = tStart + i * tStep;
                 double level = 0.0;
                 double energySum = 0.0;
                 double partitionSum = 0.0;
@@ -40,7 +39,7 @@ namespace ConsoleApplication1
                 while (Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature) > 1E-06);
                 double meanEnergy = energySum / partitionSum;
                 // Dividing by hc converts erg back to wavenumbers.
-                Console.WriteLine("{0,4}   |    {1,8:F4}  |   {2:E}", temperature, partitionSum, meanEnergy / (1.986E-16));
+                Console.WriteLine("{0,4}   |    {1,8:F4}  |   {2:E}", temperature, partitionSum, meanEnergy / 1.986E-16);
             }
             Console.ReadLine();
         }
