@@ -50,16 +50,16 @@ Module Module1
                     Next
                 Next
             Next
-            Dim I_R As New StreamWriter("mult.txt")
-            I_R.WriteLine(" Произведение матриц равно:")
-            I_R.WriteLine()
+            Dim objSW As New StreamWriter("mult.txt")
+            objSW.WriteLine(" Произведение матриц равно:")
+            objSW.WriteLine()
             For i As Integer = 0 To NM(0) - 1
-                I_R.WriteLine()
+                objSW.WriteLine()
                 For j As Integer = 0 To MK(1) - 1
-                    I_R.Write("{0};", matr_rez(i, j))
+                    objSW.Write("{0};", matr_rez(i, j))
                 Next
             Next
-            I_R.Close()
+            objSW.Close()
         End If
 
     End Sub
