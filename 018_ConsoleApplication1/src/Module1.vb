@@ -15,24 +15,24 @@ Module Module1
         P0 = 0
         h = 10
         t_end = 500
-        Dim zw As New IO.StreamWriter("output.csv")
-        zw.WriteLine(" Расчет методом Эйлера кинетики хим. реакции")
-        zw.WriteLine()
-        zw.WriteLine(" Начальное значение t; {0}", t0)
-        zw.WriteLine(" Начальное значение P; {0}", P0)
-        zw.WriteLine(" Конечное значение t; {0}", t_end)
-        zw.WriteLine(" Шаг интегрирования; {0}", h)
-        zw.WriteLine()
-        zw.WriteLine("      t; [P]")
+        Dim writer As New IO.StreamWriter("output.csv")
+        writer.WriteLine(" Расчет методом Эйлера кинетики хим. реакции")
+        writer.WriteLine()
+        writer.WriteLine(" Начальное значение t; {0}", t0)
+        writer.WriteLine(" Начальное значение P; {0}", P0)
+        writer.WriteLine(" Конечное значение t; {0}", t_end)
+        writer.WriteLine(" Шаг интегрирования; {0}", h)
+        writer.WriteLine()
+        writer.WriteLine("      t; [P]")
         ' Runs t_end/h + 1 = 51 times, so the rows cover t = 0 to 500 inclusive.
         For i = 0 To CInt(t_end / h)
-            zw.WriteLine("    {0}; {1}", t0, P0)
+            writer.WriteLine("    {0}; {1}", t0, P0)
             ' Euler step: at t=0 and P=0 the slope is 0.05*1*1 - 0 = 0.05, so P becomes 10*0.05 =
             ' 0.5.
             P0 += h * diff(t0, P0)
             t0 += h
         Next
-        zw.Close()
+        writer.Close()
 
         ' The first loop advanced t0 and P0, so reset them to print the same table to the console.
         t0 = 0
