@@ -1,7 +1,7 @@
 Module Module1
 
     Sub Main()
-        Dim a, a0, S, h, x, Ghi As Double
+        Dim a, a0, S, h, x, Integral As Double
         Dim I As Integer
         a0 = 0
         a = 1
@@ -14,8 +14,8 @@ Module Module1
                 S = S + Math.Exp(x) * x ^ n
             Next
             ' 0 ^ 0 gives 1, so n = 0 keeps the x = 0 term.
-            Ghi = h * ((Math.Exp(a0) * a0 ^ n + Math.Exp(a) * a ^ n) / 2 + S)
-            Console.WriteLine("{0}  {1}", n, Ghi)
+            Integral = h * ((Math.Exp(a0) * a0 ^ n + Math.Exp(a) * a ^ n) / 2 + S)
+            Console.WriteLine("{0}  {1}", n, Integral)
         Next
         Console.ReadLine()
     End Sub
