@@ -22,9 +22,9 @@ Module Module1
         Dim h As Double = 50
         Dim a As Double = 0
         Dim b As Double = 300
-        Dim H1F As Double = 0.1
+        Dim step_t As Double = 0.1
         Dim Tt As Double
-        Console.WriteLine(" Шаг интегрирования по t:  {0:f2}", H1F)
+        Console.WriteLine(" Шаг интегрирования по t:  {0:f2}", step_t)
         Console.WriteLine()
         Console.WriteLine("        T        Cp           H(T)")
         Console.WriteLine(" ------------------------------------")
