@@ -13,7 +13,7 @@ namespace ConsoleApplication1
         public static int number(string x, string character)
         {
             int n = 0;
-            while (!(x.IndexOf(character) == -1))
+            while (x.IndexOf(character) != -1)
             {
                 n++;
                 x = x.Substring(x.IndexOf(character) + 1);
@@ -62,11 +62,11 @@ namespace ConsoleApplication1
                     // Every swap removes exactly one inversion, so q equals the inversion count
                     // and its parity is the permutation's sign. For "3 1 2", q is 2, which is
                     // even.
-                    for (i = n; i >= 0; i -= 1)
+                    for (i = n; i >= 0; i--)
                     {
                         for (j = 1; j <= i; j++)
                         {
-                            if (!(a[j] >= a[j - 1]))
+                            if (a[j] < a[j - 1])
                             {
                                 // Swaps without a temporary. Inside checked, a sum beyond int
                                 // range throws OverflowException.
