@@ -47,7 +47,7 @@ namespace Задание_3
                                      * Math.Exp((-level - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
                         energySum += energyTerm;
                         level++;
-                    } while (!(term < 1e-06));
+                    } while (term >= 1e-06);
                     meanEnergy = energySum / partitionSum;
                     // Dividing by h*c expresses the mean energy in wavenumbers.
                     Console.WriteLine(" {0,-4}  |       {1,-9:F4}            | {2:E}", temperature, partitionSum, meanEnergy / 1.986e-16);
