@@ -8,12 +8,11 @@ namespace ConsoleApplication1
     {
         public static long number(string x)
         {
-            long numberRet = default;
+            long numberRet = 0L;
             while (x != "")
             {
                 x = x.Substring(1);
-                // checked makes the count throw OverflowException instead of wrapping.
-                numberRet = checked(numberRet + 1L);
+                numberRet = numberRet + 1L;
             }
 
             return numberRet;
@@ -82,7 +81,7 @@ namespace ConsoleApplication1
             {
                 // Left padding is half the width difference, rounded down: (10 - 8) / 2 = 1 space
                 // for "1 3 3 1 ".
-                rows[i] = Space(checked(max_length - number(rows[i])) / 2L) + rows[i];	// Ее ее длина вставляем пробелы, чтобы сделать равносторонний треугольник
+                rows[i] = Space((max_length - number(rows[i])) / 2L) + rows[i];	// Ее ее длина вставляем пробелы, чтобы сделать равносторонний треугольник
                 Console.WriteLine(rows[i]);
             }
 
