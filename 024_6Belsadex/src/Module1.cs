@@ -11,8 +11,8 @@ namespace Задача_6.Belsadex
         /// </summary>
         public static double f(double s, double r)
         {
-            return Math.Exp(-0.0076 * Math.Pow(s, 2d)) * 
-                   Math.Sin(2.67 * s - 0.00004d * Math.Pow(s, 3d)) * 
+            return Math.Exp(-0.0076 * Math.Pow(s, 2)) * 
+                   Math.Sin(2.67 * s - 0.00004 * Math.Pow(s, 3)) * 
                    Math.Sin(s * r) / s / (s * r);
         }
 
@@ -26,7 +26,7 @@ namespace Задача_6.Belsadex
                 return f(s, r);
             }
 
-            return f(s - 0.2d, r) + f(s, r);
+            return f(s - 0.2, r) + f(s, r);
         }
 
         [STAThread]
@@ -42,10 +42,10 @@ namespace Задача_6.Belsadex
             S = 30.0000000001;
 
 
-            r1 = 3d;
-            r2 = 2.2d;
-            step = 0.05d;
-            step_s = 0.2d;
+            r1 = 3.0;
+            r2 = 2.2;
+            step = 0.05;
+            step_s = 0.2;
             Console.WriteLine("Шаг интегрирования по s:   {0:F2}", step_s);
             Console.WriteLine();
             Console.WriteLine("     r            P(r)   ");
