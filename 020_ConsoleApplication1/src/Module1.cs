@@ -1,6 +1,5 @@
 namespace ConsoleApplication1
 {
-    using Microsoft.VisualBasic;
     using System;
 
     internal static class Module1
