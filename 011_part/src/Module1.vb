@@ -1,7 +1,7 @@
 Module Module1
 
     Function f(ByVal x As Double) As Double
-        ' Converts Celsius to kelvin. Example: 100 gives 1/373.15 ≈ 0.0026799.
+        ' One over the kelvin temperature. Example: 100 gives 1/373.15 ≈ 0.0026799.
         Return 1 / (x + 273.15)
     End Function
 
