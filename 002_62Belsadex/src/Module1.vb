@@ -31,9 +31,9 @@ Module Module1
         For t As Integer = 0 To (Tmax - Tmin) / h
             Tt = Tmin + t * h
             If Tt = 0 Then
-                Console.WriteLine("  {0,8}     {1,-7:F0}   {2:F0}  ", Tt, f(Tt), int(0, Tt))
+                Console.WriteLine("  {0,8}     {1,-7:F0}   {2:F0}  ", Tt, f(Tt), int(a, Tt))
             Else
-                Console.WriteLine("  {0,8}     {1,-7:F5}   {2:F5}  ", Tt, f(Tt), int(0, Tt))
+                Console.WriteLine("  {0,8}     {1,-7:F5}   {2:F5}  ", Tt, f(Tt), int(a, Tt))
             End If
         Next
         Console.ReadLine()
