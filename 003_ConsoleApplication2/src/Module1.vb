@@ -16,7 +16,7 @@ Module Module1
         Console.WriteLine("Расчет методом Эйлера кинетики хим.реакции")
         Console.WriteLine()
         Console.WriteLine("Начальное значение t; {0}", ti)
-        Console.WriteLine("Начальное значение P; {0}", 0.0)
+        Console.WriteLine("Начальное значение P; {0}", p)
         Console.WriteLine("Конечное значение t; {0}", tf)
         Console.WriteLine("Шаг интегрирования; {0}", dt)
         Console.WriteLine()
