@@ -11,7 +11,7 @@ Module Module1
     Sub Main()
 
         Dim writer As StreamWriter = New StreamWriter("output.csv")
-        Dim ti As Integer = 0, tf As Integer = 500, dt As Integer = 10, t As Integer, p As Double, pi As Double
+        Dim ti As Integer = 0, tf As Integer = 500, dt As Integer = 10, t As Integer, p As Double
         t = ti : p = 0.0
         Console.WriteLine("Расчет методом Эйлера кинетики хим.реакции")
         Console.WriteLine()
@@ -23,12 +23,11 @@ Module Module1
         Console.WriteLine("  t; [P]")
         ' Rows run t = 0 to 500, 51 in all; the step after the last row is never written.
         For t = ti To tf Step dt
-            pi = p
             Console.WriteLine("{0,3}; {1}", t, p)
             writer.WriteLine("{0,3}" + Chr(9) + " {1}", t, p)
             ' Explicit Euler step from the printed value; the first step gives 0 + 10 * 0.05 = 0.5
             ' at t = 10.
-            p = pi + dt * dp(pi, t)
+            p = p + dt * dp(p, t)
         Next
         writer.Close()
         Console.ReadLine()
