@@ -6,10 +6,10 @@ Module Module1
         Dim R0, K, a, b, e, X, Y, Xmid, Ymid, Sx, Sy, Sxx, SX2, Syy, Sxy, Rmid As Double
         Dim n, i As Integer
         Dim S1 As String
-        Dim StreamReader As StreamReader = New StreamReader("Input.txt")
-        Dim StreamWriter As StreamWriter = New StreamWriter("Output.csv")
+        Dim reader As StreamReader = New StreamReader("Input.txt")
+        Dim writer As StreamWriter = New StreamWriter("Output.csv")
 
-        S1 = StreamReader.ReadLine()
+        S1 = reader.ReadLine()
         n = Integer.Parse(S1)
 
         ' The arrays have n+1 slots; index 0 stays unused because the loops run from 1 to n.
@@ -24,7 +24,7 @@ Module Module1
 
 
         For i = 1 To n
-            S1 = StreamReader.ReadLine()
+            S1 = reader.ReadLine()
             ' Each record has four fields separated by single spaces. Both sizes must be whole
             ' numbers, and a missing space makes Substring throw.
             X = Integer.Parse(S1.Substring(0, S1.IndexOf(" ")))
@@ -84,7 +84,7 @@ Module Module1
         Console.WriteLine()
         For i = 1 To n
             Console.WriteLine("{0,2} {1,8:F4}  {2,8:F4}  {3,8:F4}  {4,10:E2}", i, Rmass(i), Vmass(i), a * Rmass(i) + b, Vmass(i) - (a * Rmass(i) + b))
-            StreamWriter.WriteLine("{0} {1} {2}", Rmass(i), Vmass(i), a * Rmass(i) + b)
+            writer.WriteLine("{0} {1} {2}", Rmass(i), Vmass(i), a * Rmass(i) + b)
         Next i
 
 
@@ -97,8 +97,8 @@ Module Module1
         Console.WriteLine(" K = {0:E3}", K)
         Console.WriteLine()
         Console.WriteLine(" e = {0:E3}", e)
-        StreamReader.Close()
-        StreamWriter.Close()
+        reader.Close()
+        writer.Close()
         Console.ReadLine()
     End Sub
 
