@@ -8,7 +8,7 @@ Module Module1
     End Function
     Sub Main()
         Dim T, x, u, Period1, Period2, dt, t_end, Turns As Double
-        Dim File As New System.IO.StreamWriter("output.csv")
+        Dim writer As New System.IO.StreamWriter("output.csv")
 
         Console.WriteLine("Введите необходимые данные:")
         Console.Write(" х 0 = ") : x = Double.Parse(Console.ReadLine())
@@ -16,11 +16,11 @@ Module Module1
         Console.Write("шаг по времени: = ") : dt = 0.001
         Console.Write(" кон _t = ") : t_end = Double.Parse(Console.ReadLine())
         Console.WriteLine()
-        File.WriteLine("t; x(t); u(t)")
+        writer.WriteLine("t; x(t); u(t)")
         While (T < t_end)
 
             ' Output
-            File.WriteLine("{0}; {1}; {2}; ", T, x, u)
+            writer.WriteLine("{0}; {1}; {2}; ", T, x, u)
             'END Output
 
             If (u * (u + a(x) * dt) < 0 And Turns < 1) Then
@@ -39,12 +39,12 @@ Module Module1
         End While
         If (Turns = 3) Then
             Console.WriteLine(" Период колебаний : {0}", Period2 - Period1)
-            File.WriteLine("Period: {0}", Period2 - Period1)
+            writer.WriteLine("Period: {0}", Period2 - Period1)
         Else
             Console.WriteLine("!Ошибка! Невозможно определить период колебания при заданном времени")
-            File.WriteLine("!Error! Time interval is not valid")
+            writer.WriteLine("!Error! Time interval is not valid")
         End If
-        File.Close()
+        writer.Close()
 
         Console.ReadLine()
     End Sub
