@@ -34,8 +34,8 @@ namespace Скобки
             // The returned index is relative to the already shortened string, not to the original
             // input.
             int index = line.IndexOf(character);
-                // Example: "a(b)c" with "(" returns 1 and leaves "b)c" in line.
-                line = line.Substring(index + 1);
+            // Example: "a(b)c" with "(" returns 1 and leaves "b)c" in line.
+            line = line.Substring(index + 1);
             return index;
         }
 
