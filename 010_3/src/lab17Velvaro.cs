@@ -7,7 +7,7 @@ namespace Задание_3
         [STAThread]
         public static void Main()
         {
-            double partitionSum, term, step, meanEnergy, energySum, energyTerm;
+            double partitionSum, term, step, meanEnergy, energySum;
             double[] frequencies = new double[3];
             frequencies[0] = 10.0;
             frequencies[1] = 100.0;
@@ -18,7 +18,6 @@ namespace Задание_3
             step = 100.0;
             term = 0.0;
             partitionSum = 0.0;
-            energyTerm = 0.0;
             energySum = 0.0;
             int level = 0;
             int frequencyIndex = 0;
@@ -43,9 +42,8 @@ namespace Задание_3
                         term = Math.Exp((-level - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
                         partitionSum += term;
                         // Each level's energy (v + 1/2)·hcν is weighted by its Boltzmann factor.
-                        energyTerm = (level + 0.5) * 1.986e-16 * frequencies[frequencyIndex]
-                                     * Math.Exp((-level - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
-                        energySum += energyTerm;
+                        energySum += (level + 0.5) * 1.986e-16 * frequencies[frequencyIndex]
+                                    * Math.Exp((-level - 0.5) * 1.986e-16 * frequencies[frequencyIndex] / 1.381e-16 / temperature);
                         level++;
                     } while (term >= 1e-06);
                     meanEnergy = energySum / partitionSum;

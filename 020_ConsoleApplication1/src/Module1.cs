@@ -7,8 +7,6 @@ namespace ConsoleApplication1
         [STAThread]
         public static void Main()
         {
-            double term = 0.0;
-            double expTerm = 0.0;
             double tStart = 100.0;
             double tEnd = 2000.0;
             double tStep = 100.0;
@@ -29,10 +27,8 @@ namespace ConsoleApplication1
                 {
                     // Level energy (v + 1/2)·hc·ν in erg, with hc = 1.986E-16 erg·cm and k =
                     // 1.381E-16 erg/K, weighted by its Boltzmann factor.
-                    term = (level + 0.5) * 1.986E-16 * frequency * Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature);
-                    energySum += term;
-                    expTerm = Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature);
-                    partitionSum += expTerm;
+                    energySum += (level + 0.5) * 1.986E-16 * frequency * Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature);
+                    partitionSum += Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature);
                     level++;
                 }
                 while (Math.Exp(-(level + 0.5) * 1.986E-16 * frequency / 1.381E-16 / temperature) > 1E-06);
